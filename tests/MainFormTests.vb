@@ -7,6 +7,7 @@ Public Class MainFormTests
     Private ReadOnly home As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly mail As String = Path.Combine(home, "Thunderbird", "Profiles", "x.default", "Mail")
     Private ReadOnly form As MainForm
+    Private ReadOnly answer As New Timer With {.Interval = 100}
 
     Public Sub New()
         Directory.CreateDirectory(mail)
@@ -17,19 +18,19 @@ Public Class MainFormTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        answer.Dispose()
         form.Dispose()
         Directory.Delete(home, True)
     End Sub
 
-    ''' <summary>Picks the file in the Open dialog, which starts the scan.</summary>
+    ''' <summary>Picks the file in the Open dialog, which starts the scan. Any later modal form is answered too.</summary>
     Private Sub Open(ByVal mbox As String)
         form.OpenFileDialog1.FileName = mbox
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
-                               If dialog IsNot Nothing Then t.Stop() : CType(dialog.AcceptButton, Button).PerformClick()
-                           End Sub
-        t.Start()
+        AddHandler answer.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                                    If dialog IsNot Nothing Then dialog.AcceptButton.PerformClick()
+                                End Sub
+        answer.Start()
         form.ToolStripButton1.PerformClick()
     End Sub
 
