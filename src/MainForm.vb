@@ -90,7 +90,7 @@ Public Class MainForm
         spos = 0
         Topos = 0
         sb = New System.Text.StringBuilder()
-        recvdate = DateTime.Parse("1900-01-01 00:00:00")
+        recvdate = DateTime.Parse("1900-01-01 00:00:00", Globalization.CultureInfo.InvariantCulture)
         sss = ""
         subject = ""
         from = ""
@@ -123,10 +123,11 @@ Public Class MainForm
                             m = Regex.Match(sb.ToString, "^From\s-\s([a-zA-Z]*)\s([a-zA-Z]*)\s(\d*)\s(\d\d:\d\d:\d\d)\s(\d*)$")
                             If m.Success Then
                                 ' Rebuilds the separator's date as "year-month-day time" from
-                                ' groups 5, 2, 3 and 4 for DateTime.Parse.
+                                ' groups 5, 2, 3 and 4 for DateTime.Parse, which reads the English
+                                ' month name in the invariant culture.
                                 headname = m.Groups.Item(5).Value & "-" & m.Groups.Item(2).Value & "-" & m.Groups.Item(3).Value & " " & m.Groups.Item(4).Value
                                 sss = ""
-                                recvdate = DateTime.Parse(headname)
+                                recvdate = DateTime.Parse(headname, Globalization.CultureInfo.InvariantCulture)
                                 Topos += 1
                             End If
                         Case 1
@@ -235,7 +236,9 @@ Public Class MainForm
         Me.DataGridView1.DataSource = Me.DataSet1
         Me.DataGridView1.DataMember = "Table1"
 
-        If DataSet1.Tables.Item("table1").Rows.Count < 1 Then
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message)
+        ElseIf DataSet1.Tables.Item("table1").Rows.Count < 1 Then
             MsgBox("Oops! Deleted messages is not found.")
         Else
             ToolStripButton4.Enabled = True

@@ -8,6 +8,7 @@ Public Class MainFormTests
     Private ReadOnly mail As String = Path.Combine(home, "Thunderbird", "Profiles", "x.default", "Mail")
     Private ReadOnly form As MainForm
     Private ReadOnly answer As New Timer With {.Interval = 100}
+    Private ReadOnly shown As New List(Of String)
 
     Public Sub New()
         Directory.CreateDirectory(mail)
@@ -23,12 +24,15 @@ Public Class MainFormTests
         Directory.Delete(home, True)
     End Sub
 
-    ''' <summary>Picks the file in the Open dialog, which starts the scan. Any later modal form is answered too.</summary>
+    ''' <summary>Picks the file in the Open dialog, which starts the scan. Any later modal form is answered too, and its text kept.</summary>
     Private Sub Open(ByVal mbox As String)
         form.OpenFileDialog1.FileName = mbox
         AddHandler answer.Tick, Sub()
                                     Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
-                                    If dialog IsNot Nothing Then dialog.AcceptButton.PerformClick()
+                                    If dialog IsNot Nothing Then
+                                        shown.Add(String.Concat(dialog.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Select(Function(f) TryCast(f.GetValue(dialog), String))))
+                                        dialog.AcceptButton.PerformClick()
+                                    End If
                                 End Sub
         answer.Start()
         form.ToolStripButton1.PerformClick()
@@ -62,18 +66,38 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub ScanListsDeletedMessages()
-        Scan("From - Tue Dec 15 10:20:30 2026", "X-Mozilla-Status: 1009", "Date: Tue, 15 Dec 2026 10:20:00 +0900",
-             "From: =?UTF-8?B?R3LDvMOfZQ==?= <a@example.com>", "Subject: Re: =?ISO-2022-JP?B?GyRCJDMkcyRLJEEkTxsoQg==?=!", "", "body", "",
-             "From - Wed Dec 16 11:00:00 2026", "X-Mozilla-Status: 0001", "Subject: read", "", "body", "",
-             "From - Thu Dec 17 12:00:00 2026", "Subject: no status", "", "body", "",
-             "From - Fri Dec 18 13:00:00 2026", "X-Mozilla-Status: 000E", "Date: Fri, 18 Dec 2026 12:59:00 +0000",
-             "From: =?UTF-8?B?***?=", "Subject: =?UTF-8?Q?caf=C3=A9?=", "", "body")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim arabic As New Globalization.CultureInfo("ar-SA")
+        ' A machine culture with another calendar and other month names; the worker takes it on.
+        Threading.Thread.CurrentThread.CurrentCulture = arabic
+        Try
+            Scan("From - Tue Dec 15 10:20:30 2026", "X-Mozilla-Status: 1009", "Date: Tue, 15 Dec 2026 10:20:00 +0900",
+                 "From: =?UTF-8?B?R3LDvMOfZQ==?= <a@example.com>", "Subject: Re: =?ISO-2022-JP?B?GyRCJDMkcyRLJEEkTxsoQg==?=!", "", "body", "",
+                 "From - Wed Dec 16 11:00:00 2026", "X-Mozilla-Status: 0001", "Subject: read", "", "body", "",
+                 "From - Thu Dec 17 12:00:00 2026", "Subject: no status", "", "body", "",
+                 "From - Fri Dec 18 13:00:00 2026", "X-Mozilla-Status: 000E", "Date: Fri, 18 Dec 2026 12:59:00 +0000",
+                 "From: =?UTF-8?B?***?=", "Subject: =?UTF-8?Q?caf=C3=A9?=", "", "body")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
 
-        Assert.Equal({New DateTime(2026, 12, 15, 10, 20, 30), New DateTime(2026, 12, 18, 13, 0, 0)}, Column("RecvDate").Select(Function(d) CDate(d)))
+        Assert.Equal({New DateTime(2026, 12, 15, 10, 20, 30).ToString(arabic), New DateTime(2026, 12, 18, 13, 0, 0).ToString(arabic)}, Column("RecvDate"))
         Assert.Equal({"Grüße", " =?UTF-8?B?***?="}, Column("Sender"))
         Assert.Equal({"Tue, 15 Dec 2026 10:20:00 +0900", "Fri, 18 Dec 2026 12:59:00 +0000"}, Column("SendDate"))
         Assert.Equal({"Re: こんにちは!", "=?UTF-8?Q?caf=C3=A9?="}, Column("Subject"))
         Assert.Equal({"OT", "RF"}, Column("Status"))
+    End Sub
+
+    <Fact>
+    Public Sub ScanShowsWhyALockedMailboxCannotBeRead()
+        Dim mbox As String = Path.Combine(mail, "Inbox")
+        File.WriteAllText(mbox, "")
+        Using lock As New FileStream(mbox, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            Dim reason As String = Assert.Throws(Of IOException)(Function() New FileStream(mbox, FileMode.Open, FileAccess.Read)).Message
+            Open(mbox)
+            Pump(Function() form.ToolStripButton1.Enabled)
+            Assert.Contains(shown, Function(text) text.Contains(reason))
+        End Using
     End Sub
 
     <Fact>
