@@ -70,157 +70,163 @@ Public Class MainForm
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         fst = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
-        Dim b As Byte
-        Dim rbuf(RBuff) As Byte
-        Dim i As Long = 0
-        Dim spos As Long
-        Dim sb As System.Text.StringBuilder
+        Try
+            Dim b As Byte
+            Dim rbuf(RBuff) As Byte
+            Dim i As Long = 0
+            Dim spos As Long
+            Dim sb As System.Text.StringBuilder
 
-        Dim headname As String
-        Dim head As Integer
-        Dim m As Match
-        Dim from As String
-        Dim Topos As Integer
-        Dim recvdate As DateTime
-        Dim dr As DataRow
+            Dim headname As String
+            Dim head As Integer
+            Dim m As Match
+            Dim from As String
+            Dim Topos As Integer
+            Dim recvdate As DateTime
+            Dim dr As DataRow
 
-        Dim subject, sss, content, bits As String
-        Dim status2 As String
+            Dim subject, sss, content, bits As String
+            Dim status2 As String
 
-        spos = 0
-        Topos = 0
-        sb = New System.Text.StringBuilder()
-        recvdate = DateTime.Parse("1900-01-01 00:00:00", Globalization.CultureInfo.InvariantCulture)
-        sss = ""
-        subject = ""
-        from = ""
-        content = ""
-        bits = ""
-        status2 = ""
-        fst.Seek(0, SeekOrigin.Begin)
-        Do While fst.Seek(0, SeekOrigin.Current) < fst.Length
-            ' Cancellation is checked once per chunk. The worker exits without setting e.Cancel,
-            ' so the rows found so far are shown as a finished result.
-            If BackgroundWorker1.CancellationPending Then
-                fst.Close()
-                Exit Sub
-            End If
-            ' Clearing first makes bytes left over from the previous chunk read as zero when the
-            ' last Read returns fewer than RBuff bytes.
-            Array.Clear(rbuf, 0, RBuff)
-            fst.Read(rbuf, 0, RBuff)
-            For Each b In rbuf
-                ' Zero bytes are skipped and not counted in i. This drops the extra element of
-                ' rbuf, which has upper bound RBuff and so holds RBuff+1 bytes, and the zeros left
-                ' after a short final read.
-                If b = &H0 Then
-                ElseIf b = &HD Then
-                    i += 1
-                    ' Topos 0 waits for a "From - " separator line. Topos 1 collects headers until
-                    ' the blank line that ends them.
-                    Select Case Topos
-                        Case 0
-                            m = Regex.Match(sb.ToString, "^From\s-\s([a-zA-Z]*)\s([a-zA-Z]*)\s(\d*)\s(\d\d:\d\d:\d\d)\s(\d*)$")
-                            If m.Success Then
-                                ' Rebuilds the separator's date as "year-month-day time" from
-                                ' groups 5, 2, 3 and 4 for DateTime.Parse, which reads the English
-                                ' month name in the invariant culture.
-                                headname = m.Groups.Item(5).Value & "-" & m.Groups.Item(2).Value & "-" & m.Groups.Item(3).Value & " " & m.Groups.Item(4).Value
-                                sss = ""
-                                recvdate = DateTime.Parse(headname, Globalization.CultureInfo.InvariantCulture)
-                                Topos += 1
-                            End If
-                        Case 1
-                            If sb.ToString = "" Then
-                                ' A header block without a status line produces no row.
-                                If sss = "" Then
-                                    Topos = 0
-                                Else
-                                    bits = ""
-                                    head = 0
-                                    Do
-                                        ' Builds a 16-character binary string, most significant
-                                        ' bit first. Each hex digit is turned into binary, read as
-                                        ' a decimal number and padded to four places. Example:
-                                        ' "0009" gives "0000000000001001".
-                                        bits = bits & String.Format("{0:0000}", CInt(Convert.ToString(Convert.ToInt32(sss.Substring(head, 1), 16), 2)))
-                                        head += 1
-                                    Loop Until head > 3
-                                    ' Index 12 is mask 0x0008 of the status value, and only
-                                    ' messages with it set become rows. Indexes 15, 14, 13 and 3
-                                    ' test masks 0x0001, 0x0002, 0x0004 and 0x1000.
-                                    If bits.Substring(12, 1) = "1" Then
-                                        status2 = ""
-                                        If bits.Substring(15, 1) = "1" Then
-                                            status2 = status2 & "O"
-                                        End If
-
-                                        If bits.Substring(14, 1) = "1" Then
-                                            status2 = status2 & "R"
-                                        End If
-
-                                        If bits.Substring(13, 1) = "1" Then
-                                            status2 = status2 & "F"
-                                        End If
-
-                                        If bits.Substring(3, 1) = "1" Then
-                                            status2 = status2 & "T"
-                                        End If
-
-                                        dr = DataSet1.Tables.Item("Table1").NewRow()
-                                        dr.Item("SendDate") = content
-                                        dr.Item("Sender") = from
-                                        dr.Item("RecvDate") = recvdate
-                                        dr.Item("Subject") = subject
-                                        dr.Item("Status") = status2
-                                        dr.Item("bit") = bits
-                                        ' Offset of the first hex digit of the status value. spos
-                                        ' counts bytes through the CR of the 22-character
-                                        ' "X-Mozilla-Status: hhhh" line, so for a line starting at
-                                        ' offset L, spos = L+23 and pos = L+18.
-                                        dr.Item("pos") = spos - 5
-                                        DataSet1.Tables.Item("Table1").Rows.Add(dr)
-                                    End If
-                                    Topos = 0
-                                End If
-                            Else
-                                ' Exactly one whitespace and four hex digits keep this line at the
-                                ' fixed length that the pos calculation relies on.
-                                m = Regex.Match(sb.ToString, "^X-Mozilla-Status:\s([0-9a-fA-F][0-9a-fA-F][0-9a-fA-F][0-9a-fA-F])$")
-                                If m.Success Then
-                                    sss = m.Groups.Item(1).Value
-                                    spos = i
-                                End If
-
-                                m = Regex.Match(sb.ToString, "^Date:\s(.*)$")
-                                If m.Success Then
-                                    content = m.Groups.Item(1).Value
-                                End If
-
-                                m = Regex.Match(sb.ToString, "^From:(.*)$")
-                                If m.Success Then
-                                    from = DecodeMailFrom(m.Groups.Item(1).Value)
-                                End If
-
-                                m = Regex.Match(sb.ToString, "^Subject:\s(.*)$")
-                                If m.Success Then
-                                    subject = DecodeMailSubject(m.Groups.Item(1).Value)
-                                End If
-                            End If
-                    End Select
-                    sb = New System.Text.StringBuilder()
-
-                ElseIf b = &HA Then
-                    i += 1
-                Else
-                    i += 1
-                    sb.Append(Chr(b))
+            spos = 0
+            Topos = 0
+            sb = New System.Text.StringBuilder()
+            recvdate = DateTime.Parse("1900-01-01 00:00:00", Globalization.CultureInfo.InvariantCulture)
+            sss = ""
+            subject = ""
+            from = ""
+            content = ""
+            bits = ""
+            status2 = ""
+            fst.Seek(0, SeekOrigin.Begin)
+            Do While fst.Seek(0, SeekOrigin.Current) < fst.Length
+                ' Cancellation is checked once per chunk. The worker exits without setting e.Cancel,
+                ' so the rows found so far are shown as a finished result.
+                If BackgroundWorker1.CancellationPending Then
+                    fst.Close()
+                    Exit Sub
                 End If
-            Next
+                ' Clearing first makes bytes left over from the previous chunk read as zero when the
+                ' last Read returns fewer than RBuff bytes.
+                Array.Clear(rbuf, 0, RBuff)
+                fst.Read(rbuf, 0, RBuff)
+                For Each b In rbuf
+                    ' Zero bytes are skipped and not counted in i. This drops the extra element of
+                    ' rbuf, which has upper bound RBuff and so holds RBuff+1 bytes, and the zeros left
+                    ' after a short final read.
+                    If b = &H0 Then
+                    ElseIf b = &HD Then
+                        i += 1
+                        ' Topos 0 waits for a "From - " separator line. Topos 1 collects headers until
+                        ' the blank line that ends them.
+                        Select Case Topos
+                            Case 0
+                                m = Regex.Match(sb.ToString, "^From\s-\s([a-zA-Z]*)\s([a-zA-Z]*)\s(\d*)\s(\d\d:\d\d:\d\d)\s(\d*)$")
+                                If m.Success Then
+                                    ' Rebuilds the separator's date as "year-month-day time" from
+                                    ' groups 5, 2, 3 and 4 for DateTime.Parse, which reads the English
+                                    ' month name in the invariant culture.
+                                    headname = m.Groups.Item(5).Value & "-" & m.Groups.Item(2).Value & "-" & m.Groups.Item(3).Value & " " & m.Groups.Item(4).Value
+                                    sss = ""
+                                    subject = ""
+                                    from = ""
+                                    content = ""
+                                    recvdate = DateTime.Parse(headname, Globalization.CultureInfo.InvariantCulture)
+                                    Topos += 1
+                                End If
+                            Case 1
+                                If sb.ToString = "" Then
+                                    ' A header block without a status line produces no row.
+                                    If sss = "" Then
+                                        Topos = 0
+                                    Else
+                                        bits = ""
+                                        head = 0
+                                        Do
+                                            ' Builds a 16-character binary string, most significant
+                                            ' bit first. Each hex digit is turned into binary, read as
+                                            ' a decimal number and padded to four places. Example:
+                                            ' "0009" gives "0000000000001001".
+                                            bits = bits & String.Format("{0:0000}", CInt(Convert.ToString(Convert.ToInt32(sss.Substring(head, 1), 16), 2)))
+                                            head += 1
+                                        Loop Until head > 3
+                                        ' Index 12 is mask 0x0008 of the status value, and only
+                                        ' messages with it set become rows. Indexes 15, 14, 13 and 3
+                                        ' test masks 0x0001, 0x0002, 0x0004 and 0x1000.
+                                        If bits.Substring(12, 1) = "1" Then
+                                            status2 = ""
+                                            If bits.Substring(15, 1) = "1" Then
+                                                status2 = status2 & "O"
+                                            End If
 
-        Loop
+                                            If bits.Substring(14, 1) = "1" Then
+                                                status2 = status2 & "R"
+                                            End If
 
-        fst.Close()
+                                            If bits.Substring(13, 1) = "1" Then
+                                                status2 = status2 & "F"
+                                            End If
+
+                                            If bits.Substring(3, 1) = "1" Then
+                                                status2 = status2 & "T"
+                                            End If
+
+                                            dr = DataSet1.Tables.Item("Table1").NewRow()
+                                            dr.Item("SendDate") = content
+                                            dr.Item("Sender") = from
+                                            dr.Item("RecvDate") = recvdate
+                                            dr.Item("Subject") = subject
+                                            dr.Item("Status") = status2
+                                            dr.Item("bit") = bits
+                                            ' Offset of the first hex digit of the status value. spos
+                                            ' counts bytes through the CR of the 22-character
+                                            ' "X-Mozilla-Status: hhhh" line, so for a line starting at
+                                            ' offset L, spos = L+23 and pos = L+18.
+                                            dr.Item("pos") = spos - 5
+                                            DataSet1.Tables.Item("Table1").Rows.Add(dr)
+                                        End If
+                                        Topos = 0
+                                    End If
+                                Else
+                                    ' Exactly one whitespace and four hex digits keep this line at the
+                                    ' fixed length that the pos calculation relies on.
+                                    m = Regex.Match(sb.ToString, "^X-Mozilla-Status:\s([0-9a-fA-F][0-9a-fA-F][0-9a-fA-F][0-9a-fA-F])$")
+                                    If m.Success Then
+                                        sss = m.Groups.Item(1).Value
+                                        spos = i
+                                    End If
+
+                                    m = Regex.Match(sb.ToString, "^Date:\s(.*)$")
+                                    If m.Success Then
+                                        content = m.Groups.Item(1).Value
+                                    End If
+
+                                    m = Regex.Match(sb.ToString, "^From:(.*)$")
+                                    If m.Success Then
+                                        from = DecodeMailFrom(m.Groups.Item(1).Value)
+                                    End If
+
+                                    m = Regex.Match(sb.ToString, "^Subject:\s(.*)$")
+                                    If m.Success Then
+                                        subject = DecodeMailSubject(m.Groups.Item(1).Value)
+                                    End If
+                                End If
+                        End Select
+                        sb = New System.Text.StringBuilder()
+
+                    ElseIf b = &HA Then
+                        i += 1
+                    Else
+                        i += 1
+                        sb.Append(Chr(b))
+                    End If
+                Next
+
+            Loop
+
+        Finally
+            fst.Close()
+        End Try
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -251,7 +257,7 @@ Public Class MainForm
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
-        If Not BackgroundWorker1.CancellationPending Then
+        If Not BackgroundWorker1.CancellationPending AndAlso fst.CanSeek Then
             ' Example: position 2,500 of length 10,000 gives 25.
             ToolStripProgressBar1.Value = Int(CDbl(fst.Position) / CDbl(fst.Length) * 100)
         End If
