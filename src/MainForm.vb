@@ -21,7 +21,7 @@ Public Class MainForm
             As Integer
 
 
-    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.Load, MyClass.Load
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim TBAppdata As String
         TBAppdata = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Thunderbird\"
 
