@@ -259,7 +259,7 @@ Public Class MainForm
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
         If Not BackgroundWorker1.CancellationPending AndAlso fst.CanSeek Then
             ' Example: position 2,500 of length 10,000 gives 25.
-            ToolStripProgressBar1.Value = Int(CDbl(fst.Position) / CDbl(fst.Length) * 100)
+            ToolStripProgressBar1.Value = Int(fst.Position / fst.Length * 100)
         End If
     End Sub
 
@@ -312,8 +312,7 @@ Public Class MainForm
     ''' unchanged.
     ''' </summary>
     Shared Function DecodeMailFrom(ByVal address As String) As String
-        Dim ss As String = address
-        Dim srcSet() As String = ss.Split(New Char() {"?"c})
+        Dim srcSet() As String = address.Split(New Char() {"?"c})
 
         If srcSet.Length > 2 Then
             If srcSet(2) = "B" Then
