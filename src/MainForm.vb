@@ -77,27 +77,27 @@ Public Class MainForm
             Dim spos As Long
             Dim sb As System.Text.StringBuilder
 
-            Dim headname As String
-            Dim head As Integer
+            Dim recvdateText As String
+            Dim digit As Integer
             Dim m As Match
             Dim from As String
-            Dim Topos As Integer
+            Dim state As Integer
             Dim recvdate As DateTime
             Dim dr As DataRow
 
-            Dim subject, sss, content, bits As String
-            Dim status2 As String
+            Dim subject, status, sendDate, bits As String
+            Dim statusLetters As String
 
             spos = 0
-            Topos = 0
+            state = 0
             sb = New System.Text.StringBuilder()
             recvdate = DateTime.Parse("1900-01-01 00:00:00", Globalization.CultureInfo.InvariantCulture)
-            sss = ""
+            status = ""
             subject = ""
             from = ""
-            content = ""
+            sendDate = ""
             bits = ""
-            status2 = ""
+            statusLetters = ""
             fst.Seek(0, SeekOrigin.Begin)
             Do While fst.Seek(0, SeekOrigin.Current) < fst.Length
                 ' Cancellation is checked once per chunk. The worker exits without setting e.Cancel,
@@ -117,66 +117,66 @@ Public Class MainForm
                     If b = &H0 Then
                     ElseIf b = &HD Then
                         i += 1
-                        ' Topos 0 waits for a "From - " separator line. Topos 1 collects headers until
+                        ' State 0 waits for a "From - " separator line. State 1 collects headers until
                         ' the blank line that ends them.
-                        Select Case Topos
+                        Select Case state
                             Case 0
                                 m = Regex.Match(sb.ToString, "^From\s-\s([a-zA-Z]*)\s([a-zA-Z]*)\s(\d*)\s(\d\d:\d\d:\d\d)\s(\d*)$")
                                 If m.Success Then
                                     ' Rebuilds the separator's date as "year-month-day time" from
                                     ' groups 5, 2, 3 and 4 for DateTime.Parse, which reads the English
                                     ' month name in the invariant culture.
-                                    headname = m.Groups.Item(5).Value & "-" & m.Groups.Item(2).Value & "-" & m.Groups.Item(3).Value & " " & m.Groups.Item(4).Value
-                                    sss = ""
+                                    recvdateText = m.Groups.Item(5).Value & "-" & m.Groups.Item(2).Value & "-" & m.Groups.Item(3).Value & " " & m.Groups.Item(4).Value
+                                    status = ""
                                     subject = ""
                                     from = ""
-                                    content = ""
-                                    recvdate = DateTime.Parse(headname, Globalization.CultureInfo.InvariantCulture)
-                                    Topos += 1
+                                    sendDate = ""
+                                    recvdate = DateTime.Parse(recvdateText, Globalization.CultureInfo.InvariantCulture)
+                                    state += 1
                                 End If
                             Case 1
                                 If sb.ToString = "" Then
                                     ' A header block without a status line produces no row.
-                                    If sss = "" Then
-                                        Topos = 0
+                                    If status = "" Then
+                                        state = 0
                                     Else
                                         bits = ""
-                                        head = 0
+                                        digit = 0
                                         Do
                                             ' Builds a 16-character binary string, most significant
                                             ' bit first. Each hex digit is turned into binary, read as
                                             ' a decimal number and padded to four places. Example:
                                             ' "0009" gives "0000000000001001".
-                                            bits = bits & String.Format("{0:0000}", CInt(Convert.ToString(Convert.ToInt32(sss.Substring(head, 1), 16), 2)))
-                                            head += 1
-                                        Loop Until head > 3
+                                            bits = bits & String.Format("{0:0000}", CInt(Convert.ToString(Convert.ToInt32(status.Substring(digit, 1), 16), 2)))
+                                            digit += 1
+                                        Loop Until digit > 3
                                         ' Index 12 is mask 0x0008 of the status value, and only
                                         ' messages with it set become rows. Indexes 15, 14, 13 and 3
                                         ' test masks 0x0001, 0x0002, 0x0004 and 0x1000.
                                         If bits.Substring(12, 1) = "1" Then
-                                            status2 = ""
+                                            statusLetters = ""
                                             If bits.Substring(15, 1) = "1" Then
-                                                status2 = status2 & "O"
+                                                statusLetters = statusLetters & "O"
                                             End If
 
                                             If bits.Substring(14, 1) = "1" Then
-                                                status2 = status2 & "R"
+                                                statusLetters = statusLetters & "R"
                                             End If
 
                                             If bits.Substring(13, 1) = "1" Then
-                                                status2 = status2 & "F"
+                                                statusLetters = statusLetters & "F"
                                             End If
 
                                             If bits.Substring(3, 1) = "1" Then
-                                                status2 = status2 & "T"
+                                                statusLetters = statusLetters & "T"
                                             End If
 
                                             dr = DataSet1.Tables.Item("Table1").NewRow()
-                                            dr.Item("SendDate") = content
+                                            dr.Item("SendDate") = sendDate
                                             dr.Item("Sender") = from
                                             dr.Item("RecvDate") = recvdate
                                             dr.Item("Subject") = subject
-                                            dr.Item("Status") = status2
+                                            dr.Item("Status") = statusLetters
                                             dr.Item("bit") = bits
                                             ' Offset of the first hex digit of the status value. spos
                                             ' counts bytes through the CR of the 22-character
@@ -185,20 +185,20 @@ Public Class MainForm
                                             dr.Item("pos") = spos - 5
                                             DataSet1.Tables.Item("Table1").Rows.Add(dr)
                                         End If
-                                        Topos = 0
+                                        state = 0
                                     End If
                                 Else
                                     ' Exactly one whitespace and four hex digits keep this line at the
                                     ' fixed length that the pos calculation relies on.
                                     m = Regex.Match(sb.ToString, "^X-Mozilla-Status:\s([0-9a-fA-F][0-9a-fA-F][0-9a-fA-F][0-9a-fA-F])$")
                                     If m.Success Then
-                                        sss = m.Groups.Item(1).Value
+                                        status = m.Groups.Item(1).Value
                                         spos = i
                                     End If
 
                                     m = Regex.Match(sb.ToString, "^Date:\s(.*)$")
                                     If m.Success Then
-                                        content = m.Groups.Item(1).Value
+                                        sendDate = m.Groups.Item(1).Value
                                     End If
 
                                     m = Regex.Match(sb.ToString, "^From:(.*)$")
