@@ -30,10 +30,10 @@ Public Class MainForm
         ' Only the Profile0 entry is read. Its Path uses forward slashes, hence the Replace below.
         ' When the key is missing, the default "0" is used as the folder name.
         GetPrivateProfileString("Profile0", "Path", "0", buf, buf.Capacity, TBIni)
-        Dim Dpath As String = buf.ToString
-        Dim FName As String = TBAppdata & Dpath.Replace("/", "\") & "\Mail\"
+        Dim ProfilePath As String = buf.ToString
+        Dim MailFolder As String = TBAppdata & ProfilePath.Replace("/", "\") & "\Mail\"
 
-        OpenFileDialog1.InitialDirectory = FName
+        OpenFileDialog1.InitialDirectory = MailFolder
 
     End Sub
 
@@ -308,19 +308,19 @@ Public Class MainForm
     ''' <summary>
     ''' Splitting "=?charset?B?payload?=..." on "?" puts the charset in part 1 and the payload in
     ''' part 3. On success only the decoded text is returned, and text after the encoded word is
-    ''' dropped. With exactly three parts, srcSet(3) throws inside the Try and the input comes back
+    ''' dropped. With exactly three parts, parts(3) throws inside the Try and the input comes back
     ''' unchanged.
     ''' </summary>
     Shared Function DecodeMailFrom(ByVal address As String) As String
-        Dim srcSet() As String = address.Split(New Char() {"?"c})
+        Dim parts() As String = address.Split(New Char() {"?"c})
 
-        If srcSet.Length > 2 Then
-            If srcSet(2) = "B" Then
+        If parts.Length > 2 Then
+            If parts(2) = "B" Then
                 Dim resbyte As Byte()
                 Dim str As String
                 Try
-                    resbyte = Convert.FromBase64String(srcSet(3))
-                    str = System.Text.Encoding.GetEncoding(srcSet(1)).GetString(resbyte)
+                    resbyte = Convert.FromBase64String(parts(3))
+                    str = System.Text.Encoding.GetEncoding(parts(1)).GetString(resbyte)
                 Catch
                     Return address
                 End Try
@@ -380,8 +380,8 @@ Public Class MainForm
                     ' Example: bits ending "1001" give "0001", value 1, written as the ASCII digit
                     ' "1". The other three digits are left as they are.
                     sbit = "0" & sbit.Substring(13, 3)
-                    Dim chr As Short = Convert.ToInt16(sbit, 2)
-                    Dim d As Byte = Asc(chr.ToString("X"))
+                    Dim lowDigit As Short = Convert.ToInt16(sbit, 2)
+                    Dim d As Byte = Asc(lowDigit.ToString("X"))
                     ' pos+3 is the fourth, lowest hex digit. Only that byte is rewritten, so the
                     ' file length and every other stored pos stay valid.
                     fst.Seek(r.Cells.Item("pos").Value + 3, SeekOrigin.Begin)
