@@ -103,7 +103,6 @@ Public Class MainForm
                 ' Cancellation is checked once per chunk. The worker exits without setting e.Cancel,
                 ' so the rows found so far are shown as a finished result.
                 If BackgroundWorker1.CancellationPending Then
-                    fst.Close()
                     Exit Sub
                 End If
                 ' Clearing first makes bytes left over from the previous chunk read as zero when the
